@@ -7,10 +7,10 @@ Public Class Accounts
 
     Private lstAccounts As New List(Of Account)
     ''' <summary>
-    ''' CodeBase is the path of the running assembly. GetDirectoryName strips the file name, so
-    ''' Accounts.xml sits beside the executable.
+    ''' Location is the local path of the running assembly. GetDirectoryName strips the file name,
+    ''' so Accounts.xml sits beside the executable.
     ''' </summary>
-    Private strFilename As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) & "\Accounts.xml"
+    Private strFilename As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\Accounts.xml"
 
 
     Public Property AccountList() As List(Of Account)

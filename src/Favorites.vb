@@ -8,7 +8,7 @@ Public Class Favorites
     ''' <summary>
     ''' Favorites.xml is kept in the executable's directory, the same place as Accounts.xml.
     ''' </summary>
-    Private strFilename As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().GetName().CodeBase) & "\Favorites.xml"
+    Private strFilename As String = System.IO.Path.GetDirectoryName(System.Reflection.Assembly.GetExecutingAssembly().Location) & "\Favorites.xml"
 
     Public Property FavoriteList() As List(Of String)
         Get

@@ -40,12 +40,11 @@ ByVal SelectedFolder As VoipSMS.StoreProvider.Folder)
             xDoc.Load(FileName)
             xMessage = xDoc.CreateElement("message")
             xDate = xDoc.CreateAttribute("date")
-            ' The stored date and time are taken from the moment of this call, not from
-            ' msg.DateTime. With "ddMMyyyy" and "HHmm", 5 March 2024 at 14:07 gives "05032024"
-            ' and "1407", and seconds are dropped.
-            xDate.Value() = Date.Now.ToString("ddMMyyyy")
+            ' The stored date and time are the message's own. With "ddMMyyyy" and "HHmm", 5 March
+            ' 2024 at 14:07 gives "05032024" and "1407", and seconds are dropped.
+            xDate.Value() = msg.DateTime.ToString("ddMMyyyy")
             xTime = xDoc.CreateAttribute("time")
-            xTime.Value() = Date.Now.ToString("HHmm")
+            xTime.Value() = msg.DateTime.ToString("HHmm")
             xSent = xDoc.CreateAttribute("sent")
             ' Booleans are stored as "1" or "0", and readers treat any value other than "1" as
             ' False.
@@ -118,7 +117,6 @@ End Function
                 rdMessage.RecipientName = xRead.GetAttribute("name")
                 rdMessage.RecipientNr = xRead.GetAttribute("nr")
                 xRead.ReadStartElement("recipient")
-                xRead.ReadEndElement()
                 xRead.MoveToContent()
                 xRead.ReadStartElement("body")
                 rdMessage.Body = xRead.ReadString

@@ -162,6 +162,7 @@ Partial Class frmFolders
         '
         Me.lvwMessages.Columns.Add(Me.colDate)
         Me.lvwMessages.Columns.Add(Me.colRecipient)
+        Me.lvwMessages.ContextMenu = Me.ctmItem
         Me.lvwMessages.Dock = System.Windows.Forms.DockStyle.Top
         Me.lvwMessages.FullRowSelect = True
         Me.lvwMessages.HeaderStyle = System.Windows.Forms.ColumnHeaderStyle.Nonclickable

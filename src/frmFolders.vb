@@ -240,7 +240,7 @@ Public Class frmFolders
 
     End Sub
 
-    Private Sub mnuDeleteItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDeleteItem.Click
+    Private Sub mnuDeleteItem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDeleteItem.Click, mnuDeleteItem2.Click
 
         ' Delete the selected message.
         If (Me.lvwMessages.SelectedIndices.Count = 1) Then

@@ -91,7 +91,7 @@ Public Class frmOptions
         ' The default account is matched by name, so it is marked only if a listed account has
         ' exactly that name.
         Dim strDefaultAccount As String = Settings.getSetting("defaultaccount")
-        For Each Account As Account In Accounts.AccountList
+        For Each Account As Account In modMain.Accounts.AccountList
             item = New ListViewItem
             item.Text = Account.Name
             If strDefaultAccount.Equals(Account.Name) Then
@@ -114,7 +114,7 @@ Public Class frmOptions
         Next
         Dim strFavorite As String
 
-        For Each strFavorite In Favorites.FavoriteList
+        For Each strFavorite In modMain.Favorites.FavoriteList
             item = New ListViewItem
             item.Text = strFavorite
             lvwFavorites.Items.Add(item)
@@ -184,16 +184,16 @@ Public Class frmOptions
         Dim i As Integer
         ' Favorites are saved in list view order, so the order set with move up and move down is
         ' kept.
-        Favorites.FavoriteList.Clear()
+        modMain.Favorites.FavoriteList.Clear()
         For i = 0 To lvwFavorites.Items.Count - 1
-            Favorites.FavoriteList.Add(lvwFavorites.Items(i).Text)
+            modMain.Favorites.FavoriteList.Add(lvwFavorites.Items(i).Text)
         Next
-        Favorites.Save()
+        modMain.Favorites.Save()
         Settings.setSetting("favorites", CStr(IIf(chkFavorites.Checked, "1", "0")))
 
         Dim N As Integer
         ' The account list is rebuilt from the row tags. Rows without an Account tag are dropped.
-        Accounts.AccountList.Clear()
+        modMain.Accounts.AccountList.Clear()
         For N = 0 To lvwAccounts.Items.Count - 1
             If TypeOf lvwAccounts.Items(N).Tag Is Account Then
                 MyAccount = CType(lvwAccounts.Items(N).Tag, Account)
@@ -202,10 +202,10 @@ Public Class frmOptions
                 If Not lvwAccounts.Items(N).SubItems(1).Text = "" Then
                     Settings.setSetting("defaultaccount", lvwAccounts.Items(N).SubItems(0).Text)
                 End If
-                Accounts.AccountList.Add(MyAccount)
+                modMain.Accounts.AccountList.Add(MyAccount)
             End If
         Next
-        Accounts.Save()
+        modMain.Accounts.Save()
         Settings.SaveSettings()
 
         DialogResult = DialogResult.OK
@@ -215,7 +215,7 @@ Public Class frmOptions
         DialogResult = DialogResult.Cancel
     End Sub
 
-    Private Sub cboStoreMessages_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub cboStoreMessages_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboStoreMessages.SelectedIndexChanged
         If blInitialized Then
             If cboStoreMessages.Text = getString("none") Then
                 Dim res As DialogResult
@@ -230,7 +230,7 @@ Public Class frmOptions
             res = MessageBox.Show(String.Format(getString("confirm_delete_account"), lvwAccounts.Items(lvwAccounts.SelectedIndices(0)).Text), getString("confirm"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If res = DialogResult.Yes Then
                 ' The account leaves Accounts.AccountList at once, before Save or Cancel.
-                Accounts.AccountList.Remove(CType(lvwAccounts.Items(lvwAccounts.SelectedIndices(0)).Tag, Account))
+                modMain.Accounts.AccountList.Remove(CType(lvwAccounts.Items(lvwAccounts.SelectedIndices(0)).Tag, Account))
                 lvwAccounts.Items.RemoveAt(lvwAccounts.SelectedIndices(0))
             End If
         End If
@@ -310,7 +310,7 @@ Public Class frmOptions
             If res = DialogResult.Yes Then
                 ' The favorite leaves Favorites.FavoriteList at once, by text, before Save or
                 ' Cancel.
-                Favorites.FavoriteList.Remove(lvwFavorites.Items(lvwFavorites.SelectedIndices(0)).Text)
+                modMain.Favorites.FavoriteList.Remove(lvwFavorites.Items(lvwFavorites.SelectedIndices(0)).Text)
                 lvwFavorites.Items.RemoveAt(lvwFavorites.SelectedIndices(0))
             End If
         End If

@@ -46,6 +46,7 @@ Partial Class frmSendMessage
         '
         'txtResponse
         '
+        Me.txtResponse.ContextMenu = Me.ctmEdit
         Me.txtResponse.Dock = System.Windows.Forms.DockStyle.Fill
         Me.txtResponse.Location = New System.Drawing.Point(0, 0)
         Me.txtResponse.Multiline = True

@@ -30,9 +30,9 @@ Module modMain
     Private clsFavorites As New Favorites
     Private lstContacts As New List(Of Contact)
     ''' <summary>
-    ''' Directory of the running assembly's CodeBase, read once when the module starts.
+    ''' Directory of the running assembly's local file, read once when the module starts.
     ''' </summary>
-    Private strApplicationPath As String = System.IO.Path.GetDirectoryName([Assembly].GetExecutingAssembly.GetName.CodeBase)
+    Private strApplicationPath As String = System.IO.Path.GetDirectoryName([Assembly].GetExecutingAssembly.Location)
     Private strUpdateURL As String = "http://updates.example/VoipSMS.xml"
 
     Public ReadOnly Property ApplicationPath() As String
@@ -85,6 +85,30 @@ Module modMain
             Return strUpdateURL
         End Get
     End Property
+
+    ''' <summary>
+    ''' The program's start; the phone's interceptor starts it with -received for an incoming SMS.
+    ''' </summary>
+    Public Sub Main(ByVal args() As String)
+        Application.Run(Start(args))
+    End Sub
+
+    ''' <summary>
+    ''' Loads the accounts, favorites and contacts and makes the main window, which with -received
+    ''' takes each SMS that the interceptor for strApplicationKey hands over.
+    ''' </summary>
+    Friend Function Start(ByVal args() As String) As frmMain
+        Accounts.Load()
+        Favorites.Load()
+        OutlookContacts = Contact.GetContacts()
+        System.Net.ServicePointManager.CertificatePolicy = New TrustAllCertificatePolicy
+        frm = New frmMain
+        If Array.IndexOf(args, "-received") >= 0 Then
+            MessageInterceptor = New MessageInterceptor(strApplicationKey, True)
+            AddHandler MessageInterceptor.MessageReceived, AddressOf frm.MessageReceived
+        End If
+        Return frm
+    End Function
 
     ''' <summary>
     ''' Builds a new ResourceManager over the "VoipSMS.strings" resources on every call; an unknown
