@@ -68,7 +68,11 @@ Namespace Microsoft.WindowsMobile.PocketOutlook.MessageInterception
             tmrHeld = New Timer With {.Interval = 100, .Enabled = True}
         End Sub
 
+        ''' <summary>
+        ''' While nothing handles MessageReceived, the phone keeps holding the SMS.
+        ''' </summary>
         Private Sub tmrHeld_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrHeld.Tick
+            If MessageReceivedEvent Is Nothing Then Exit Sub
             tmrHeld.Stop()
             For Each smsHeld As SmsMessage In Phone.TakeHeld(strKey)
                 RaiseEvent MessageReceived(Me, New MessageInterceptorEventArgs(smsHeld))
