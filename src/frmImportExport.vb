@@ -97,8 +97,8 @@ Public Class frmImportExport
         If IO.File.Exists(txtImportFilename.Text) Then
 
             Dim l_Store As StoreProvider
-            ' The lowered path is used both for the extension check and as the path passed to
-            ' Import.
+            ' The lowered path is used for the extension check only; Import takes the path as
+            ' chosen, since file names are case-sensitive here.
             Dim l_FileType As String = txtImportFilename.Text.ToLower
             Dim l_Dummy As String = cboImportFolder.Text.ToLower
             ' If no folder name matches, l_Folder keeps its default enum value.
@@ -110,10 +110,10 @@ Public Class frmImportExport
 
             If l_FileType.EndsWith(".xml") Then
                 l_Store = New StoreXML(l_Folder)
-                l_Result = l_Store.Import(l_FileType)
+                l_Result = l_Store.Import(txtImportFilename.Text)
             ElseIf l_FileType.EndsWith(".txt") Then
                 l_Store = New StoreText(l_Folder)
-                l_Result = l_Store.Import(l_FileType)
+                l_Result = l_Store.Import(txtImportFilename.Text)
             End If
 
             ' An extension other than .xml or .txt leaves l_Result False, so it is reported as a

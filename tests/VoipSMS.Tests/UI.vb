@@ -12,6 +12,8 @@ Friend Module UI
     Private exFailure As Exception
 
     Friend Sub Fresh()
+        ' As under Application.Run, so that background workers finish on this thread.
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext)
         For Each tmr As Timer In lstTimers
             tmr.Dispose()
         Next
@@ -28,6 +30,7 @@ Friend Module UI
         Dim strPhone As String = Path.Combine(ApplicationPath, "phone")
         If Directory.Exists(strPhone) Then Directory.Delete(strPhone, True)
         Environment.SetEnvironmentVariable("PHONE_DIR", strPhone)
+        Environment.CurrentDirectory = ApplicationPath
         modMain.Accounts.AccountList.Clear()
         modMain.Favorites.FavoriteList.Clear()
         For Each strName As String In {"store", "store_location", "store_password", "favorites", "defaultaccount", "defaultcountrycode", "autocompletedelay", "displaysip", "incoming_display", "incoming_notify", "incoming_sound", "incoming_intercept"}
@@ -75,6 +78,7 @@ Friend Module UI
                                      act(frmFit)
                                  Catch ex As Exception
                                      exFailure = If(exFailure, ex)
+                                     frmFit.Close()
                                  End Try
                              End Sub
         lstTimers.Add(tmr)
@@ -83,8 +87,9 @@ Friend Module UI
 
     Friend Sub PumpUntil(ByVal done As Func(Of Boolean))
         Dim dtEnd As DateTime = DateTime.Now.AddSeconds(20)
-        Do Until done()
+        Do
             If exFailure IsNot Nothing Then Throw New Exception("an answer failed", exFailure)
+            If done() Then Exit Do
             Assert.True(DateTime.Now < dtEnd, "timed out")
             Application.DoEvents()
             Threading.Thread.Sleep(10)
@@ -96,6 +101,15 @@ Friend Module UI
     ''' </summary>
     Friend Sub PumpAnswers()
         PumpUntil(Function() lstTimers.Count = 0)
+    End Sub
+
+    ''' <summary>
+    ''' Selects that item alone, as a tap on it does.
+    ''' </summary>
+    Friend Sub Tap(ByVal lvw As ListView, ByVal index As Integer)
+        For Each lviItem As ListViewItem In lvw.Items
+            lviItem.Selected = (lviItem.Index = index)
+        Next
     End Sub
 
     Friend Function NewMessage(ByVal nr As String, ByVal name As String, ByVal body As String, ByVal time As DateTime) As Message
