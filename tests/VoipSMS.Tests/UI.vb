@@ -22,8 +22,20 @@ Friend Module UI
             f.Dispose()
         Next
         If frmStarted IsNot Nothing Then RemoveHandler modMain.MessageInterceptor.MessageReceived, AddressOf frmStarted.MessageReceived
+        modMain.MessageInterceptor = New MessageInterceptor
         Shown.Clear()
         exFailure = Nothing
+        ' Closes the windows of a test that waits too long, so that it fails instead of hanging.
+        Dim tmrGuard As New Timer With {.Interval = 30000}
+        AddHandler tmrGuard.Tick, Sub()
+                                      tmrGuard.Stop()
+                                      exFailure = If(exFailure, New TimeoutException)
+                                      For Each f As Form In Application.OpenForms.Cast(Of Form).Reverse.ToList
+                                          If Not TypeOf f Is frmMain Then f.Close()
+                                      Next
+                                  End Sub
+        lstTimers.Add(tmrGuard)
+        tmrGuard.Start()
         For Each strFile As String In {"Accounts.xml", "Favorites.xml", "Settings.txt", "inbox.txt", "sentitems.txt", "inbox.xml", "sentitems.xml"}
             File.Delete(Path.Combine(ApplicationPath, strFile))
         Next
@@ -100,7 +112,7 @@ Friend Module UI
     ''' Waits until every answer given has been used.
     ''' </summary>
     Friend Sub PumpAnswers()
-        PumpUntil(Function() lstTimers.Count = 0)
+        PumpUntil(Function() lstTimers.Count = 1)
     End Sub
 
     ''' <summary>
