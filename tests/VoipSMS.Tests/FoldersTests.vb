@@ -210,4 +210,11 @@ Public Class FoldersTests
         Assert.Equal("Eve 0655555555 from text 05032024 1407", StoreProvider.getProvider(StoreProvider.Folder.Inbox).Load.Select(Function(m) String.Join(" ", m.RecipientName, m.RecipientNr, m.Body, m.DateTime.ToString("ddMMyyyy HHmm"))).Single)
         Assert.Equal("Fay 0666666666 from xml 06032024 0815", StoreProvider.getProvider(StoreProvider.Folder.SentItems).Load.Select(Function(m) String.Join(" ", m.RecipientName, m.RecipientNr, m.Body, m.DateTime.ToString("ddMMyyyy HHmm"))).Single)
     End Sub
+
+    <Fact>
+    Public Sub TextStoreKeepsABodyThatHoldsTheSeparator()
+        Fresh()
+        StoreProvider.getProvider(StoreProvider.Folder.Inbox).Add(NewMessage("0611111111", "Ann", "a^b|c", dtBase))
+        Assert.Equal("Ann 0611111111 a^b|c 05032026 1407", StoreProvider.getProvider(StoreProvider.Folder.Inbox).Load.Select(Function(m) String.Join(" ", m.RecipientName, m.RecipientNr, m.Body, m.DateTime.ToString("ddMMyyyy HHmm"))).Single)
+    End Sub
 End Class
