@@ -30,12 +30,16 @@ Public Class OptionsTests
                                   f.txtDefaultCountryCode.Text = "+32"
                                   f.nudAutoCompleteDelay.Value = 300
                                   f.chkDisplaySip.Checked = True
+                                  f.cboStoreMessages.SelectedIndex = 1
+                                  OnMessageBox("OK")
+                                  f.cboStoreMessages.SelectedIndex = 0
                                   f.cboStoreMessages.SelectedIndex = 2
                                   f.txtFoldersPassword1.Text = "secret"
                                   f.mnuSave.PerformClick()
                               End Sub)
         frm.mnuOptions.PerformClick()
         PumpAnswers()
+        Assert.Equal({getString("warning_disablestoremessages")}, Shown)
         Assert.True(frm.ipKeyboard.Enabled)
         Assert.Equal(300, frm.tmrAutoComplete.Interval)
         Assert.Equal("+32|300|1|1|2|secret|0|", NextStart().GetData("settings"))

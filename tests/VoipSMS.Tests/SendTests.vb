@@ -58,6 +58,7 @@ Public Class SendTests
             frm.txtMessage.Text = "Hi"
             OnForm(Of frmSendMessage)(Sub(f)
                                           strResponse = f.txtResponse.Text
+                                          Assert.Same(f.ctmEdit, f.txtResponse.ContextMenu)
                                           f.mnuClose.PerformClick()
                                       End Sub, Function(f) f.prbProgress.Value = 100)
             frm.mnuSend.PerformClick()
