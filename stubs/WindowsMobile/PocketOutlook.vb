@@ -93,10 +93,14 @@ Namespace Microsoft.WindowsMobile.PocketOutlook.MessageInterception
         End Sub
 
         ''' <summary>
-        ''' Removes the launcher of this interceptor's key, which it was made for or enabled with.
+        ''' Removes the launcher of this interceptor's key, which it was made for or enabled with;
+        ''' without one, the launchers that start the running program.
         ''' </summary>
         Public Sub DisableApplicationLauncher()
-            If strKey IsNot Nothing Then Phone.SetLauncher(strKey, Nothing, Nothing, InterceptionAction)
+            Dim strProgram As String = System.Reflection.Assembly.GetEntryAssembly()?.Location
+            For Each lnLauncher As Launcher In Phone.ReadLaunchers()
+                If lnLauncher.Key = strKey OrElse (strKey Is Nothing AndAlso lnLauncher.Program = strProgram) Then Phone.SetLauncher(lnLauncher.Key, Nothing, Nothing, InterceptionAction)
+            Next
         End Sub
     End Class
 End Namespace
