@@ -8,6 +8,7 @@ Imports Microsoft.WindowsMobile.PocketOutlook.MessageInterception
 Friend Module UI
     Friend ReadOnly Shown As New List(Of String)
     Private ReadOnly lstTimers As New List(Of Timer)
+    Private tmrGuard As Timer
     Private frmStarted As frmMain
     Private exFailure As Exception
 
@@ -18,6 +19,7 @@ Friend Module UI
             tmr.Dispose()
         Next
         lstTimers.Clear()
+        If tmrGuard IsNot Nothing Then tmrGuard.Dispose()
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form))
             f.Dispose()
         Next
@@ -26,7 +28,7 @@ Friend Module UI
         Shown.Clear()
         exFailure = Nothing
         ' Closes the windows of a test that waits too long, so that it fails instead of hanging.
-        Dim tmrGuard As New Timer With {.Interval = 30000}
+        tmrGuard = New Timer With {.Interval = 30000}
         AddHandler tmrGuard.Tick, Sub()
                                       tmrGuard.Stop()
                                       exFailure = If(exFailure, New TimeoutException)
@@ -34,7 +36,6 @@ Friend Module UI
                                           If Not TypeOf f Is frmMain Then f.Close()
                                       Next
                                   End Sub
-        lstTimers.Add(tmrGuard)
         tmrGuard.Start()
         For Each strFile As String In {"Accounts.xml", "Favorites.xml", "Settings.txt", "inbox.txt", "sentitems.txt", "inbox.xml", "sentitems.xml"}
             File.Delete(Path.Combine(ApplicationPath, strFile))
@@ -112,7 +113,7 @@ Friend Module UI
     ''' Waits until every answer given has been used.
     ''' </summary>
     Friend Sub PumpAnswers()
-        PumpUntil(Function() lstTimers.Count = 1)
+        PumpUntil(Function() lstTimers.Count = 0)
     End Sub
 
     ''' <summary>
