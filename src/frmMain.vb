@@ -199,7 +199,7 @@ Public Class frmMain
             Case IncomingActionEnum.Notification
                 Dim ntfMessage As New Notification
                 ntfMessage.Caption = getString("notification_newmessage_title")
-                ntfMessage.Text = String.Format(getString("notification_newmessage_descr"), SenderText(msgIncoming), msgIncoming.Body) & _
+                ntfMessage.Text = String.Format(getString("notification_newmessage_descr"), Net.WebUtility.HtmlEncode(SenderText(msgIncoming)), Net.WebUtility.HtmlEncode(msgIncoming.Body)) & _
                     "<br><br>" & getString("notification_newmessage_whattodo") & "<br>" & _
                     "<a href=""view"">" & getString("notification_viewmessage") & "</a> " & _
                     "<a href=""dismiss"">" & getString("notification_dismiss") & "</a> " & _

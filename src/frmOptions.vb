@@ -295,7 +295,7 @@ Public Class frmOptions
         End If
     End Sub
 
-    Private Sub chkFavorites_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFavorites.CheckStateChanged
+    Private Sub chkFavorites_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkFavorites.CheckStateChanged, chkFavorites.CheckedChanged
         pnlFavorites.Enabled = chkFavorites.Checked
     End Sub
 

@@ -114,7 +114,11 @@ Public Class frmUpdate
             Dim result As DialogResult = MessageBox.Show(String.Format(getString("update_newversionavailable"), urResult.Version, urResult.Date), strApplicationName, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             ' Only http and https links are opened; a malformed URL makes IsWebUrl return False.
             If result = Windows.Forms.DialogResult.Yes AndAlso IsWebUrl(urResult.URL) Then
-                Process.Start(New ProcessStartInfo(urResult.URL, ""))
+                If Environment.OSVersion.Platform = PlatformID.Unix Then
+                    Process.Start(New ProcessStartInfo("xdg-open", ControlChars.Quote & urResult.URL & ControlChars.Quote) With {.UseShellExecute = False})
+                Else
+                    Process.Start(New ProcessStartInfo(urResult.URL, ""))
+                End If
             End If
         Else
             MessageBox.Show(getString("update_nonewversionavailable"), strApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1)

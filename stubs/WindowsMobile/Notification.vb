@@ -1,7 +1,7 @@
 ' Stand-in for the phone's notification bubble, Microsoft.WindowsCE.Forms.Notification: while
-' Visible it shows Caption and Text (HTML, whose <br> break lines) in a small window, with a
-' button for each <a href="response">choice</a> in Text; a click raises ResponseSubmitted with
-' that response.
+' Visible it shows Caption and Text (HTML, whose <br> break lines and whose entities are decoded)
+' in a small window, with a button for each <a href="response">choice</a> in Text; a click raises
+' ResponseSubmitted with that response.
 Imports System.ComponentModel
 Imports System.Text.RegularExpressions
 Imports System.Windows.Forms
@@ -50,7 +50,7 @@ Namespace Microsoft.WindowsCE.Forms
                 pnlChoices.Controls.Add(btnChoice)
             Next
             Dim strPlain As String = Regex.Replace(Text, "<br\s*/?>", vbCrLf, RegexOptions.IgnoreCase)
-            Dim lblText As New Label With {.Dock = DockStyle.Fill, .Text = Regex.Replace(strPlain, "<a\s.*?</a>|<[^>]*>", "", RegexOptions.IgnoreCase)}
+            Dim lblText As New Label With {.Dock = DockStyle.Fill, .UseMnemonic = False, .Text = Net.WebUtility.HtmlDecode(Regex.Replace(strPlain, "<a\s.*?</a>|<[^>]*>", "", RegexOptions.IgnoreCase))}
             frmBubble = New Form With {.Text = Caption, .ClientSize = New Drawing.Size(240, 120), .ControlBox = False}
             frmBubble.Controls.Add(lblText)
             frmBubble.Controls.Add(pnlChoices)

@@ -70,7 +70,7 @@ Public Class IncomingTests
         Dim lstTexts As New List(Of String)
         OnForm(Of frmViewMessage)(Sub(f) f.mnuCancel.PerformClick())
         For Each strChoice As String In {"notification_dismiss", "notification_delete", "notification_viewmessage"}
-            Receive("0611111111", "Ann", strChoice)
+            Receive("0611111111", "Ann", If(strChoice = "notification_delete", "Prices: 3<5 and 7>6 & more", strChoice))
             OnForm(Of Form)(Sub(f)
                                 lstTexts.Add(f.Controls.OfType(Of Label).Single.Text)
                                 f.Controls.OfType(Of FlowLayoutPanel).Single.Controls.OfType(Of Button).Single(Function(b) b.Text = getString(strChoice)).PerformClick()
@@ -78,7 +78,7 @@ Public Class IncomingTests
             PumpUntil(Function() lstTexts.Count = Array.IndexOf({"notification_dismiss", "notification_delete", "notification_viewmessage"}, strChoice) + 1)
         Next
         PumpAnswers()
-        Assert.All(lstTexts, Sub(t) Assert.StartsWith(String.Format(getString("notification_newmessage_descr"), "Ann (0611111111)", "notification_").Replace("<br>", vbCrLf), t))
+        Assert.Equal({"notification_dismiss", "Prices: 3<5 and 7>6 & more", "notification_viewmessage"}.Select(Function(b) String.Format(getString("notification_newmessage_descr"), "Ann (0611111111)", b).Replace("<br>", vbCrLf)), lstTexts.Select(Function(t) t.Remove(t.IndexOf(vbCrLf & vbCrLf))))
         Assert.Equal({"none*", "notification_dismiss*", "notification_viewmessage"}, Inbox)
     End Sub
 

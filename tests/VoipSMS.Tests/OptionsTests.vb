@@ -86,6 +86,14 @@ Public Class OptionsTests
                               End Sub)
         frm.mnuOptions.PerformClick()
         PumpAnswers()
+        Dim blnEnabled As Boolean
+        OnForm(Of frmOptions)(Sub(f)
+                                  blnEnabled = f.lvwFavorites.Enabled AndAlso f.cboFavoriteContacts.Enabled AndAlso f.btnAddFavorite.Enabled
+                                  f.mnuCancel.PerformClick()
+                              End Sub)
+        frm.mnuOptions.PerformClick()
+        PumpAnswers()
+        Assert.True(blnEnabled)
         Dim adNext As AppDomain = NextStart()
         Assert.Equal("Ann Smith (0612345678)", adNext.GetData("favorites"))
         Assert.Equal("1", CStr(adNext.GetData("settings")).Split("|"c)(6))

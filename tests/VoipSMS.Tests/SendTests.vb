@@ -77,14 +77,22 @@ Public Class SendTests
     Public Sub CheckForUpdateTellsWhetherTheServedVersionIsNewer()
         Fresh()
         Directory.CreateDirectory(Path.Combine(ApplicationPath, "files"))
+        ' xdg-open, with no desktop, hands the page to the command that BROWSER names: a recorder.
+        Dim strOpened As String = Path.Combine(ApplicationPath, "opened.txt")
+        File.Delete(strOpened)
+        File.WriteAllText(Path.Combine(ApplicationPath, "browser.sh"), "#!/bin/sh" & vbLf & "echo ""$1"" > """ & strOpened & """" & vbLf)
+        Process.Start("chmod", "+x browser.sh").WaitForExit()
+        Environment.SetEnvironmentVariable("BROWSER", Path.Combine(ApplicationPath, "browser.sh"))
         Dim frm As frmMain = Start()
         Using New Gateway
             For Each strVersion As String In {"2.5.0", "2.4.0"}
                 File.WriteAllText(Path.Combine(ApplicationPath, "files", "VoipSMS.xml"), "<applications><application name=""VoipSMS""><version nr=""" & strVersion & """ date=""2026-12-01"" /><url>http://updates.example/VoipSMS.cab</url></application></applications>")
-                CheckForUpdate(frm, If(strVersion = "2.5.0", "No", "OK"))
+                CheckForUpdate(frm, If(strVersion = "2.5.0", "Yes", "OK"))
             Next
         End Using
         CheckForUpdate(frm, "OK")
+        PumpUntil(Function() File.Exists(strOpened) AndAlso File.ReadAllText(strOpened) <> "")
+        Assert.Equal("http://updates.example/VoipSMS.cab" & vbLf, File.ReadAllText(strOpened))
         Assert.Equal({String.Format(getString("update_newversionavailable"), "2.5.0", "2026-12-01"), getString("update_nonewversionavailable"), getString("update_nonewversionavailable")}, Shown)
     End Sub
 
