@@ -19,6 +19,13 @@ Public Class FoldersTests
         Return f.lvwMessages.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text & If(i.ImageIndex = 0, "", "*")).ToArray
     End Function
 
+    ''' <summary>
+    ''' The one message stored in that folder: name, number, body, date and time.
+    ''' </summary>
+    Private Shared Function StoredMessage(ByVal folder As StoreProvider.Folder) As String
+        Return StoreProvider.getProvider(folder).Load.Select(Function(m) String.Join(" ", m.RecipientName, m.RecipientNr, m.Body, m.DateTime.ToString("ddMMyyyy HHmm"))).Single
+    End Function
+
     Private Shared Function Loaded(ByVal f As frmFolders, ByVal count As Integer) As Boolean
         Return f.lvwMessages.Items.Count = count AndAlso f.sbStatus.Text <> ""
     End Function
@@ -210,14 +217,14 @@ Public Class FoldersTests
         frm.mnuFolders.PerformClick()
         PumpAnswers()
         Assert.Equal({getString("error_nofilespecified"), getString("import_succesfully"), getString("import_succesfully")}, Shown)
-        Assert.Equal("Eve 0655555555 from text 05032024 1407", StoreProvider.getProvider(StoreProvider.Folder.Inbox).Load.Select(Function(m) String.Join(" ", m.RecipientName, m.RecipientNr, m.Body, m.DateTime.ToString("ddMMyyyy HHmm"))).Single)
-        Assert.Equal("Fay 0666666666 from xml 06032024 0815", StoreProvider.getProvider(StoreProvider.Folder.SentItems).Load.Select(Function(m) String.Join(" ", m.RecipientName, m.RecipientNr, m.Body, m.DateTime.ToString("ddMMyyyy HHmm"))).Single)
+        Assert.Equal("Eve 0655555555 from text 05032024 1407", StoredMessage(StoreProvider.Folder.Inbox))
+        Assert.Equal("Fay 0666666666 from xml 06032024 0815", StoredMessage(StoreProvider.Folder.SentItems))
     End Sub
 
     <Fact>
     Public Sub TextStoreKeepsABodyThatHoldsTheSeparator()
         Fresh()
         StoreProvider.getProvider(StoreProvider.Folder.Inbox).Add(NewMessage("0611111111", "Ann", "a^b|c", dtBase))
-        Assert.Equal("Ann 0611111111 a^b|c 05032026 1407", StoreProvider.getProvider(StoreProvider.Folder.Inbox).Load.Select(Function(m) String.Join(" ", m.RecipientName, m.RecipientNr, m.Body, m.DateTime.ToString("ddMMyyyy HHmm"))).Single)
+        Assert.Equal("Ann 0611111111 a^b|c 05032026 1407", StoredMessage(StoreProvider.Folder.Inbox))
     End Sub
 End Class

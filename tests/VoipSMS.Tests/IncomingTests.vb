@@ -69,13 +69,14 @@ Public Class IncomingTests
         Settings.setSetting("incoming_display", "2")
         Dim lstTexts As New List(Of String)
         OnForm(Of frmViewMessage)(Sub(f) f.mnuCancel.PerformClick())
-        For Each strChoice As String In {"notification_dismiss", "notification_delete", "notification_viewmessage"}
+        Dim arrChoices() As String = {"notification_dismiss", "notification_delete", "notification_viewmessage"}
+        For Each strChoice As String In arrChoices
             Receive("0611111111", "Ann", If(strChoice = "notification_delete", "Prices: 3<5 and 7>6 & more", strChoice))
             OnForm(Of Form)(Sub(f)
                                 lstTexts.Add(f.Controls.OfType(Of Label).Single.Text)
                                 f.Controls.OfType(Of FlowLayoutPanel).Single.Controls.OfType(Of Button).Single(Function(b) b.Text = getString(strChoice)).PerformClick()
                             End Sub, Function(f) f.Text = getString("notification_newmessage_title"))
-            PumpUntil(Function() lstTexts.Count = Array.IndexOf({"notification_dismiss", "notification_delete", "notification_viewmessage"}, strChoice) + 1)
+            PumpUntil(Function() lstTexts.Count = Array.IndexOf(arrChoices, strChoice) + 1)
         Next
         PumpAnswers()
         Assert.Equal({"notification_dismiss", "Prices: 3<5 and 7>6 & more", "notification_viewmessage"}.Select(Function(b) String.Format(getString("notification_newmessage_descr"), "Ann (0611111111)", b).Replace("<br>", vbCrLf)), lstTexts.Select(Function(t) t.Remove(t.IndexOf(vbCrLf & vbCrLf))))
