@@ -48,6 +48,7 @@ Public Class Accounts
             strWriter.WriteEndDocument()
             strWriter.Flush()
             strWriter.Close()
+            Return True
         Else
             ' fout betreffende het niet aanwezig zijn van het document
         End If
@@ -61,59 +62,57 @@ Public Class Accounts
     Public Function Load() As List(Of Account)
         Dim accCurrent As Account
         If File.Exists(strFilename) Then
-            Dim strReader As XmlTextReader = New XmlTextReader(strFilename)
+            Using strReader As XmlTextReader = New XmlTextReader(strFilename)
 
-            ' begonnen op het document, laten we dan maar verdergaan
-            strReader.Read()
-            strReader.ReadStartElement("accounts")
-            ' The loop ends at the first node that is not a start element, which is the closing
-            ' accounts tag.
-            Do Until strReader.EOF
-                accCurrent = New Account
+                ' begonnen op het document, laten we dan maar verdergaan
+                strReader.Read()
+                strReader.ReadStartElement("accounts")
+                ' The loop ends at the first node that is not a start element, which is the closing
+                ' accounts tag.
+                Do Until strReader.EOF
+                    accCurrent = New Account
 
-                ' naar acount gaan
-                If Not strReader.IsStartElement() Then
-                    ' als we het einde van de account-lijst bereiken, dan is alles klaar
-                    ' er zullen geen andere elementen zijn want dan zou deze fout gelopen zijn
-                    Exit Do
-                End If
+                    ' naar acount gaan
+                    If Not strReader.IsStartElement() Then
+                        ' als we het einde van de account-lijst bereiken, dan is alles klaar
+                        ' er zullen geen andere elementen zijn want dan zou deze fout gelopen zijn
+                        Exit Do
+                    End If
 
-                ' naar attribuuten gaan
-                strReader.MoveToContent()
-                ' GetAttribute returns Nothing when the attribute is absent, so a missing
-                ' attribute leaves that property Nothing instead of empty.
-                accCurrent.Name = strReader.GetAttribute("name")
+                    ' naar attribuuten gaan
+                    strReader.MoveToContent()
+                    ' GetAttribute returns Nothing when the attribute is absent, so a missing
+                    ' attribute leaves that property Nothing instead of empty.
+                    accCurrent.Name = strReader.GetAttribute("name")
 
-                ' verder in de account gaan
-                strReader.ReadStartElement("account")
+                    ' verder in de account gaan
+                    strReader.ReadStartElement("account")
 
-                ' nog meer attributen
-                strReader.MoveToContent()
-                accCurrent.Username = strReader.GetAttribute("username")
-                accCurrent.Password = strReader.GetAttribute("password")
-                accCurrent.Sender = strReader.GetAttribute("sender")
+                    ' nog meer attributen
+                    strReader.MoveToContent()
+                    accCurrent.Username = strReader.GetAttribute("username")
+                    accCurrent.Password = strReader.GetAttribute("password")
+                    accCurrent.Sender = strReader.GetAttribute("sender")
 
-                ' verder gaan zonder te lezen dan gaan we naar de volgende account
-                strReader.ReadStartElement("credentials")
-                ' Credentials has no content, so reading its start tag also passes it completely,
-                ' and the reader lands on link.
-                strReader.ReadStartElement("link")
+                    ' verder gaan zonder te lezen dan gaan we naar de volgende account
+                    strReader.ReadStartElement("credentials")
+                    ' Credentials has no content, so reading its start tag also passes it completely,
+                    ' and the reader lands on link.
 
-                ' oke, we zijn in de tekstelementen, konden we beter reeds doen in het geval van kinderen,
-                ' maar de link zal het enige element zijn. Gewoon de tekst dan maar uitlezen
-                strReader.MoveToContent()
-                accCurrent.Link = strReader.ReadString()
+                    ' oke, we zijn in de tekstelementen, konden we beter reeds doen in het geval van kinderen,
+                    ' maar de link zal het enige element zijn. Gewoon de tekst dan maar uitlezen
+                    ' An empty link is written as <link />, which ReadElementString reads as "".
+                    accCurrent.Link = strReader.ReadElementString("link")
 
-                ' hier zouden we het einde van de tags moeten voorbij komen..
-                strReader.ReadEndElement()
-                ' The first ReadEndElement closes link, this one closes account. Credentials has
-                ' no end tag to consume.
-                strReader.ReadEndElement()
+                    ' hier zouden we het einde van de tags moeten voorbij komen..
+                    ' ReadElementString closed link, this one closes account. Credentials has no end
+                    ' tag to consume.
+                    strReader.ReadEndElement()
 
-                Me.lstAccounts.Add(accCurrent)
-            Loop
+                    Me.lstAccounts.Add(accCurrent)
+                Loop
 
-            strReader.Close()
+            End Using
         End If
         ' This is the same list instance that AccountList exposes, so changes made through either
         ' are seen by both.

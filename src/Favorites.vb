@@ -34,6 +34,7 @@ Public Class Favorites
             strWriter.WriteEndDocument()
             strWriter.Flush()
             strWriter.Close()
+            Return True
         End If
         Return False
     End Function

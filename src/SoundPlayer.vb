@@ -7,8 +7,9 @@ Public Class SoundPlayer
     Public Declare Function SndStop Lib "aygshell.dll" (ByVal SoundScope As Int32, ByVal hSound As IntPtr) As Int32
 
     Public Sub Play(ByVal FileName As String)
-        ' SndOpen stores the new handle in hSound. SndPlayAsync returns without waiting for
-        ' playback to end.
+        ' SndOpen stores the new handle in hSound, so the one of the sound before is closed
+        ' first. SndPlayAsync returns without waiting for playback to end.
+        If hSound <> IntPtr.Zero Then SndClose(hSound)
         SndOpen(FileName, hSound)
         SndPlayAsync(hSound, 0)
     End Sub
@@ -16,6 +17,7 @@ Public Class SoundPlayer
     Public Sub [Stop]()
         ' Only the most recently opened handle is closed.
         SndClose(hSound)
+        hSound = IntPtr.Zero
         SndStop(1, IntPtr.Zero)
     End Sub
 

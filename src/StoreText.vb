@@ -54,15 +54,14 @@ Public Class StoreText
         Try
             If System.IO.File.Exists(FileName) Then
                 Dim msg As Message
-                Dim srFile As StreamReader
                 Dim sLine As String
-                srFile = New StreamReader(FileName)
-                Do Until srFile.EndOfStream = True
-                    sLine = srFile.ReadLine
-                    msg = ParseLine(sLine)
-                    lstMessages.Add(msg)
-                Loop
-                srFile.Close()
+                Using srFile As New StreamReader(FileName)
+                    Do Until srFile.EndOfStream = True
+                        sLine = srFile.ReadLine
+                        msg = ParseLine(sLine)
+                        lstMessages.Add(msg)
+                    Loop
+                End Using
             End If
             Return lstMessages
         Catch ex As Exception
@@ -74,15 +73,16 @@ Public Class StoreText
 
     ''' <summary>
     ''' Appends to Filename rather than overwriting it, so repeated exports accumulate in the
-    ''' same file.
+    ''' same file. Returns False, writing nothing, when the folder can't be read.
     ''' </summary>
     Public Overrides Function Export(ByVal Filename As String) As Boolean
 
         Dim lstMessages As List(Of Message) = New List(Of Message)
+        lstMessages = VoipSMS.StoreProvider.getProvider(fSelectedFolder).Load
+        If lstMessages Is Nothing Then Return False
         Dim swFile As New StreamWriter(Filename, True)
         Dim Separate As Char
         Separate = arrSeparators(0)
-        lstMessages = VoipSMS.StoreProvider.getProvider(fSelectedFolder).Load
         For Each msg As Message In lstMessages
 
             ' Separate is not reset between messages, so a body containing every candidate
@@ -110,15 +110,14 @@ Public Class StoreText
 
             If System.IO.File.Exists(Filename) Then
                 Dim msg As Message
-                Dim srFile As StreamReader
                 Dim sLine As String
-                srFile = New StreamReader(Filename)
-                Do Until srFile.EndOfStream = True
-                    sLine = srFile.ReadLine
-                    msg = ParseLine(sLine)
-                    VoipSMS.StoreProvider.getProvider(fSelectedFolder).Add(msg)
-                Loop
-                srFile.Close()
+                Using srFile As New StreamReader(Filename)
+                    Do Until srFile.EndOfStream = True
+                        sLine = srFile.ReadLine
+                        msg = ParseLine(sLine)
+                        VoipSMS.StoreProvider.getProvider(fSelectedFolder).Add(msg)
+                    Loop
+                End Using
             End If
             Return True
         Catch ex As Exception
@@ -159,12 +158,13 @@ Public Class StoreText
 
     ''' <summary>
     ''' Same rewrite as in the XML store: remove the first equal entry, sort, delete, then add
-    ''' the rest back. Always returns True.
+    ''' the rest back. Returns False only when the folder can't be read.
     ''' </summary>
     Public Overrides Function Delete(ByVal msg As VoipSMS.Message) As Boolean
         Dim lstMessages As New List(Of VoipSMS.Message)
         Dim bRemoved As Boolean = False
         lstMessages = Me.Load
+        If lstMessages Is Nothing Then Return False
         bRemoved = lstMessages.Remove(msg)
         If bRemoved Then
             lstMessages.Sort(New MessageSort)
@@ -201,6 +201,7 @@ Public Class StoreText
         Dim lstMessages As New List(Of VoipSMS.Message)
         Dim bMoved As Boolean = False
         lstMessages = Load()
+        If lstMessages Is Nothing Then Return False
         If lstMessages.IndexOf(msg) > -1 Then
             lstMessages.Item(lstMessages.IndexOf(msg)).Read = True
             lstMessages.Sort(New MessageSort)
@@ -221,6 +222,7 @@ Public Class StoreText
         Dim lstMessages As New List(Of VoipSMS.Message)
         Dim bMoved As Boolean = False
         lstMessages = Load()
+        If lstMessages Is Nothing Then Return False
         If lstMessages.IndexOf(msg) > -1 Then
             lstMessages.Item(lstMessages.IndexOf(msg)).Read = False
             lstMessages.Sort(New MessageSort)

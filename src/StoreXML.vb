@@ -92,39 +92,39 @@ End Function
 
         Dim lstMessages As New List(Of Message)
         If System.IO.File.Exists(FileName) Then
-            Dim xRead As XmlTextReader = New XmlTextReader(FileName)
-            xRead.Read()
-            xRead.ReadStartElement("messages")
-            ' The loop ends at the first node that is not a start element, which is the
-            ' closing "messages" tag.
-            While Not xRead.EOF
-                Dim rdMessage As New Message
-                If xRead.IsStartElement() Then
-                Else
-                    Exit While
-                End If
-                xRead.MoveToContent()
-                Dim sDate As String = xRead.GetAttribute("date")
-                Dim sTime As String = xRead.GetAttribute("time")
-                rdMessage.Sent = IIf(xRead.GetAttribute("sent") = "1", True, False)
-                rdMessage.Read = IIf(xRead.GetAttribute("read") = "1", True, False)
-                ' Rebuilds the timestamp from fixed-width fields. For example, "05032024" and
-                ' "1407" give year 2024, month 3, day 5, 14:07:00. A shorter or non-numeric
-                ' value makes Substring or the Date constructor throw.
-                rdMessage.DateTime = New Date(sDate.Substring(4, 4), sDate.Substring(2, 2), sDate.Substring(0, 2), sTime.Substring(0, 2), sTime.Substring(2, 2), 0)
-                xRead.ReadStartElement("message")
-                xRead.MoveToContent()
-                rdMessage.RecipientName = xRead.GetAttribute("name")
-                rdMessage.RecipientNr = xRead.GetAttribute("nr")
-                xRead.ReadStartElement("recipient")
-                xRead.MoveToContent()
-                xRead.ReadStartElement("body")
-                rdMessage.Body = xRead.ReadString
-                xRead.ReadEndElement()
-                xRead.ReadEndElement()
-                lstMessages.Add(rdMessage)
-            End While
-            xRead.Close()
+            Using xRead As XmlTextReader = New XmlTextReader(FileName)
+                xRead.Read()
+                xRead.ReadStartElement("messages")
+                ' The loop ends at the first node that is not a start element, which is the
+                ' closing "messages" tag.
+                While Not xRead.EOF
+                    Dim rdMessage As New Message
+                    If xRead.IsStartElement() Then
+                    Else
+                        Exit While
+                    End If
+                    xRead.MoveToContent()
+                    Dim sDate As String = xRead.GetAttribute("date")
+                    Dim sTime As String = xRead.GetAttribute("time")
+                    rdMessage.Sent = IIf(xRead.GetAttribute("sent") = "1", True, False)
+                    rdMessage.Read = IIf(xRead.GetAttribute("read") = "1", True, False)
+                    ' Rebuilds the timestamp from fixed-width fields. For example, "05032024" and
+                    ' "1407" give year 2024, month 3, day 5, 14:07:00. A shorter or non-numeric
+                    ' value makes Substring or the Date constructor throw.
+                    rdMessage.DateTime = New Date(sDate.Substring(4, 4), sDate.Substring(2, 2), sDate.Substring(0, 2), sTime.Substring(0, 2), sTime.Substring(2, 2), 0)
+                    xRead.ReadStartElement("message")
+                    xRead.MoveToContent()
+                    rdMessage.RecipientName = xRead.GetAttribute("name")
+                    rdMessage.RecipientNr = xRead.GetAttribute("nr")
+                    xRead.ReadStartElement("recipient")
+                    xRead.MoveToContent()
+                    xRead.ReadStartElement("body")
+                    rdMessage.Body = xRead.ReadString
+                    xRead.ReadEndElement()
+                    xRead.ReadEndElement()
+                    lstMessages.Add(rdMessage)
+                End While
+            End Using
         End If
         Return lstMessages
     End Function
@@ -150,9 +150,8 @@ End Function
     ''' </summary>
     Public Overrides Function Export(ByVal Filename As String) As Boolean
         Dim lstMessages As List(Of Message) = New List(Of Message)
-        Dim xWrite As XmlTextWriter = New XmlTextWriter(Filename, Encoding.Default)
-
         lstMessages = StoreProvider.getProvider(fSelectedFolder).Load()
+        Dim xWrite As XmlTextWriter = New XmlTextWriter(Filename, Encoding.Default)
 
         xWrite.WriteStartDocument()
         xWrite.WriteStartElement("messages")
@@ -199,6 +198,7 @@ End Function
                     Dim sDate As String = xRead.GetAttribute("date")
                     Dim sTime As String = xRead.GetAttribute("time")
                     importMessage.Sent = IIf(xRead.GetAttribute("sent") = "1", True, False)
+                    importMessage.Read = IIf(xRead.GetAttribute("read") = "1", True, False)
                     importMessage.DateTime = New Date(sDate.Substring(4, 4), sDate.Substring(2, 2), sDate.Substring(0, 2), sTime.Substring(0, 2), sTime.Substring(2, 2), 0)
                     xRead.ReadStartElement("message")
                     xRead.MoveToContent()
@@ -281,6 +281,7 @@ End Function
         Dim bMoved As Boolean = False
         lstMessages = Load()
         If lstMessages.IndexOf(msg) > -1 Then
+            bMoved = Not lstMessages.Item(lstMessages.IndexOf(msg)).Read
             lstMessages.Item(lstMessages.IndexOf(msg)).Read = True
             If bMoved Then
                 lstMessages.Sort(New MessageSort)
@@ -299,6 +300,7 @@ End Function
         Dim bMoved As Boolean = False
         lstMessages = Load()
         If lstMessages.IndexOf(msg) > -1 Then
+            bMoved = lstMessages.Item(lstMessages.IndexOf(msg)).Read
             lstMessages.Item(lstMessages.IndexOf(msg)).Read = False
             If bMoved Then
                 lstMessages.Sort(New MessageSort)

@@ -222,6 +222,33 @@ Public Class FoldersTests
     End Sub
 
     <Fact>
+    Public Sub ExportOfATextFolderThatCannotBeReadFails()
+        Fresh()
+        File.WriteAllText(Path.Combine(ApplicationPath, "inbox.txt"), "^05032026^1407^0611111111^Ann^first^0^1" & vbLf & vbLf)
+        Dim strDated As String = Path.Combine(ApplicationPath, DateTime.Now.Year & "-" & DateTime.Now.Month & "-" & DateTime.Now.Day & ".txt")
+        File.Delete(strDated)
+        Dim frm As frmMain = Start()
+        OnMessageBox("OK")
+        OnForm(Of frmFolders)(Sub(f)
+                                  OnForm(Of frmImportExport)(Sub(x)
+                                                                 x.tbcImportExport.SelectedIndex = 1
+                                                                 OnMessageBox("OK")
+                                                                 x.mnuImportExport.PerformClick()
+                                                                 x.mnuClose.PerformClick()
+                                                             End Sub)
+                                  ' The folder is read again after Import/Export closes.
+                                  OnMessageBox("OK")
+                                  f.mnuImportExport.PerformClick()
+                                  PumpAnswers()
+                                  f.mnuClose.PerformClick()
+                              End Sub, Function(f) f.sbStatus.Text <> "")
+        frm.mnuFolders.PerformClick()
+        PumpAnswers()
+        Assert.Equal({getString("error_couldnotloadmessages"), getString("export_failed"), getString("error_couldnotloadmessages")}, Shown)
+        Assert.False(File.Exists(strDated))
+    End Sub
+
+    <Fact>
     Public Sub TextStoreKeepsABodyThatHoldsTheSeparator()
         Fresh()
         StoreProvider.getProvider(StoreProvider.Folder.Inbox).Add(NewMessage("0611111111", "Ann", "a^b|c", dtBase))
