@@ -52,6 +52,10 @@ Public Class frmFolders
 
         Me.lvwMessages.Items.Clear()
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        ' A load still running, as after a quick switch of folder, finishes first.
+        Do While Me.bgwInitialize.IsBusy
+            Application.DoEvents()
+        Loop
         Me.bgwInitialize.RunWorkerAsync()
 
 
@@ -106,7 +110,7 @@ Public Class frmFolders
 
                 If Me.lvwMessages.Items.Count > 0 Then Me.lvwMessages.Items(0).Selected = True
                 Me.mnuDeleteItem.Enabled = (Me.lvwMessages.SelectedIndices.Count = 1)
-                Me.mnuEmptySentItems.Enabled = Me.lvwMessages.Items.Count > 0
+                Me.mnuEmptySentItems.Enabled = Me.fSelectedFolder <> StoreProvider.Folder.SentItems OrElse Me.lvwMessages.Items.Count > 0
 
             Else
                 MessageBox.Show(modMain.getString("error_couldnotloadmessages"), modMain.strApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1)
@@ -259,6 +263,7 @@ Public Class frmFolders
         Dim drAnswer As DialogResult = MessageBox.Show(getString("confirm_delete_all"), getString("confirm"), MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
         If drAnswer = Windows.Forms.DialogResult.Yes Then
 
+            If Me.blSynced = False Then StoreProvider.getProvider(Me.fSelectedFolder).Save(Me.lstMessages)
             If (StoreProvider.getProvider(StoreProvider.Folder.Inbox).Clear) Then Me.Initialize()
 
         End If
@@ -270,6 +275,7 @@ Public Class frmFolders
         Dim drAnswer As DialogResult = MessageBox.Show(getString("confirm_delete_all"), getString("confirm"), MessageBoxButtons.YesNo, MessageBoxIcon.Warning, MessageBoxDefaultButton.Button2)
         If drAnswer = Windows.Forms.DialogResult.Yes Then
 
+            If Me.blSynced = False Then StoreProvider.getProvider(Me.fSelectedFolder).Save(Me.lstMessages)
             If (StoreProvider.getProvider(StoreProvider.Folder.SentItems).Clear) Then Me.Initialize()
 
         End If
@@ -278,6 +284,7 @@ Public Class frmFolders
 
     Private Sub mnuImportExport_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuImportExport.Click
 
+        If Me.blSynced = False Then StoreProvider.getProvider(Me.fSelectedFolder).Save(Me.lstMessages)
         Dim frmImportExport As New frmImportExport
         frmImportExport.ShowDialog()
 

@@ -146,7 +146,7 @@
         '
         'ofdOpen
         '
-        Me.ofdOpen.Filter = "Supported types (*.txt, *.xml)|*.txt,*.xml"
+        Me.ofdOpen.Filter = "Supported types (*.txt, *.xml)|*.txt;*.xml"
         '
         'tbcImportExport
         '

@@ -246,7 +246,7 @@ Partial Class frmOptions
         Me.Label1.Location = New System.Drawing.Point(3, 4)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(228, 20)
-        Me.Label1.Text = "Application settings"
+        Me.Label1.Text = "Storage"
         '
         'Label2
         '

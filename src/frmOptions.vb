@@ -10,6 +10,7 @@ Public Class frmOptions
     Private MyAccount As Account = New Account()
     Private spPlayer As SoundPlayer = New SoundPlayer()
     Private blInitialized As Boolean = False
+    Private intStoreMessages As Integer
 
     Private Sub frmOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ipKeyboard.Enabled = False
@@ -145,6 +146,11 @@ Public Class frmOptions
     End Sub
 
     Private Sub mnuSave_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSave.Click
+        ' Nothing is saved until the folders password and its confirmation are the same.
+        If Not txtFoldersPassword1.Text.Equals(txtFoldersPassword2.Text) Then
+            MessageBox.Show(getString("folders_passwordinvalid"), strApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+            Exit Sub
+        End If
         With Settings
             .setSetting("displaysip", CStr(IIf(chkDisplaySip.Checked, "1", "0")))
             ' store is 1 for any choice other than none. store_location keeps the exact index.
@@ -158,16 +164,17 @@ Public Class frmOptions
             Else
                 .setSetting("store_location", "0")
             End If
-            ' A launcher already registered under strApplicationKey is left unchanged.
-            ' InterceptionAction is set only when a new launcher is registered. On an incoming
-            ' message the launcher starts VoipSMS.exe with the -received argument.
+            ' A launcher already registered under strApplicationKey is left unchanged while the
+            ' saved choice stays the same; a new choice registers it again with its
+            ' InterceptionAction. On an incoming message the launcher starts VoipSMS.exe with the
+            ' -received argument.
             If cboInterceptSMS.SelectedIndex.Equals(1) Then
-                If Not MessageInterceptor.IsApplicationLauncherEnabled(strApplicationKey) Then
+                If Not MessageInterceptor.IsApplicationLauncherEnabled(strApplicationKey) OrElse Not .getSetting("incoming_intercept").Equals("1") Then
                     MessageInterceptor.InterceptionAction = InterceptionAction.Notify
                     MessageInterceptor.EnableApplicationLauncher(strApplicationKey, Path.Combine(ApplicationPath, "VoipSMS.exe"), " -received")
                 End If
             ElseIf cboInterceptSMS.SelectedIndex.Equals(2) Then
-                If Not MessageInterceptor.IsApplicationLauncherEnabled(strApplicationKey) Then
+                If Not MessageInterceptor.IsApplicationLauncherEnabled(strApplicationKey) OrElse Not .getSetting("incoming_intercept").Equals("2") Then
                     MessageInterceptor.InterceptionAction = InterceptionAction.NotifyAndDelete
                     MessageInterceptor.EnableApplicationLauncher(strApplicationKey, Path.Combine(ApplicationPath, "VoipSMS.exe"), " -received")
                 End If
@@ -197,10 +204,10 @@ Public Class frmOptions
         For N = 0 To lvwAccounts.Items.Count - 1
             If TypeOf lvwAccounts.Items(N).Tag Is Account Then
                 MyAccount = CType(lvwAccounts.Items(N).Tag, Account)
-                ' The default is taken from the row marked in the second column. If no row is
-                ' marked, defaultaccount keeps its earlier value.
+                ' The default is the account of the row marked in the second column, by the name it
+                ' has now. If no row is marked, defaultaccount keeps its earlier value.
                 If Not lvwAccounts.Items(N).SubItems(1).Text = "" Then
-                    Settings.setSetting("defaultaccount", lvwAccounts.Items(N).SubItems(0).Text)
+                    Settings.setSetting("defaultaccount", MyAccount.Name)
                 End If
                 modMain.Accounts.AccountList.Add(MyAccount)
             End If
@@ -220,8 +227,11 @@ Public Class frmOptions
             If cboStoreMessages.Text = getString("none") Then
                 Dim res As DialogResult
                 res = MessageBox.Show(getString("warning_disablestoremessages"), strApplicationName, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+                ' Cancel goes back to the choice made before.
+                If res = DialogResult.Cancel Then cboStoreMessages.SelectedIndex = intStoreMessages
             End If
         End If
+        intStoreMessages = cboStoreMessages.SelectedIndex
     End Sub
 
     Private Sub mnuDeleteAccount_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuDeleteAccount.Click
@@ -229,8 +239,7 @@ Public Class frmOptions
             Dim res As DialogResult
             res = MessageBox.Show(String.Format(getString("confirm_delete_account"), lvwAccounts.Items(lvwAccounts.SelectedIndices(0)).Text), getString("confirm"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If res = DialogResult.Yes Then
-                ' The account leaves Accounts.AccountList at once, before Save or Cancel.
-                modMain.Accounts.AccountList.Remove(CType(lvwAccounts.Items(lvwAccounts.SelectedIndices(0)).Tag, Account))
+                ' Only the row goes; Save rebuilds Accounts.AccountList from the rows, Cancel keeps it.
                 lvwAccounts.Items.RemoveAt(lvwAccounts.SelectedIndices(0))
             End If
         End If
@@ -308,9 +317,8 @@ Public Class frmOptions
             Dim res As DialogResult
             res = MessageBox.Show(String.Format(getString("confirm_delete_favorite"), lvwFavorites.Items(lvwFavorites.SelectedIndices(0)).Text), getString("confirm"), MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2)
             If res = DialogResult.Yes Then
-                ' The favorite leaves Favorites.FavoriteList at once, by text, before Save or
-                ' Cancel.
-                modMain.Favorites.FavoriteList.Remove(lvwFavorites.Items(lvwFavorites.SelectedIndices(0)).Text)
+                ' Only the row goes; Save rebuilds Favorites.FavoriteList from the rows, Cancel keeps
+                ' it.
                 lvwFavorites.Items.RemoveAt(lvwFavorites.SelectedIndices(0))
             End If
         End If
@@ -405,6 +413,7 @@ Public Class frmOptions
         If res = DialogResult.OK Then
             txtSound.Text = dlgBrowse.SelectedFile
         End If
+        dlgBrowse.Dispose()
     End Sub
 
     Private Sub txtSound_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSound.TextChanged
@@ -451,8 +460,8 @@ Public Class frmOptions
     End Sub
 
     Private Sub chkPlaySound_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkPlaySound.CheckStateChanged
-        txtSound.Enabled = chkPlaySound.Enabled
-        btnBrowseSound.Enabled = chkPlaySound.Enabled
-        btnPlaySound.Enabled = chkPlaySound.Enabled AndAlso Not (txtSound.Text = "") AndAlso File.Exists(txtSound.Text)
+        txtSound.Enabled = chkPlaySound.Checked
+        btnBrowseSound.Enabled = chkPlaySound.Checked
+        btnPlaySound.Enabled = chkPlaySound.Checked AndAlso Not (txtSound.Text = "") AndAlso File.Exists(txtSound.Text)
     End Sub
 End Class

@@ -141,9 +141,6 @@ Public Class frmSendMessage
                 If blnSent = True Then
                     txtResponse.Invoke(delStatus, getString("sendmessage_done") & vbCrLf)
 
-                ElseIf blnSent = False And strResult.Equals("error") = True Then
-                    txtResponse.Invoke(delStatus, getString("sendmessage_done") & vbCrLf)
-                    blnSent = True
                 Else
                     txtResponse.Invoke(delStatus, getString("sendmessage_failed") & vbCrLf)
                     txtResponse.Invoke(delStatus, getString("sendmessage_operationaborted") & vbCrLf)

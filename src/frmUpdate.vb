@@ -43,6 +43,8 @@ Public Class frmUpdate
     End Sub
 
     Private Sub mnuCheck_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCheck.Click
+        ' A tap while a check is running is passed over.
+        If bgwCheck.IsBusy Then Exit Sub
         lblDescription.Text = getString("update_connecting")
         bgwCheck.RunWorkerAsync()
     End Sub
@@ -108,9 +110,10 @@ Public Class frmUpdate
 
     Private Sub bgwCheck_RunWorkerCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwCheck.RunWorkerCompleted
         lblDescription.Text = getString("update_completed")
-        ' When DoWork fails, e.Result stays Nothing, which CBool turns into False, so the
-        ' up-to-date message appears.
-        If CBool(e.Result) = True Then
+        ' When DoWork fails, e.Result stays Nothing, and the check is reported as failed.
+        If e.Result Is Nothing Then
+            MessageBox.Show(getString("failed"), strApplicationName, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1)
+        ElseIf CBool(e.Result) = True Then
             Dim result As DialogResult = MessageBox.Show(String.Format(getString("update_newversionavailable"), urResult.Version, urResult.Date), strApplicationName, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1)
             ' Only http and https links are opened; a malformed URL makes IsWebUrl return False.
             If result = Windows.Forms.DialogResult.Yes AndAlso IsWebUrl(urResult.URL) Then

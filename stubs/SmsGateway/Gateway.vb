@@ -4,7 +4,8 @@
 ' A GET for .../sendsms.php checks username and password against the account it was started with,
 ' that "to" is a number and that "text" is not empty; then it appends the SMS (from, to, text,
 ' time, separated by tabs) to the outbox file and answers result 1, else result 0 with the reason in
-' description. Any other path is served from the files folder, also when it is asked as a proxy.
+' description, which is just "error" when the outbox can't be written. Any other path is served
+' from the files folder, also when it is asked as a proxy.
 Imports System.Collections.Generic
 Imports System.IO
 Imports System.Net
@@ -79,9 +80,13 @@ Module Gateway
         ElseIf query("text") = "" Then
             strDescription = "No text"
         Else
-            File.AppendAllText(strOutbox, String.Join(vbTab, query("from"), query("to"), query("text"), DateTime.Now.ToString("s")) & vbLf)
-            strResult = "1"
-            strDescription = "Message sent"
+            Try
+                File.AppendAllText(strOutbox, String.Join(vbTab, query("from"), query("to"), query("text"), DateTime.Now.ToString("s")) & vbLf)
+                strResult = "1"
+                strDescription = "Message sent"
+            Catch ex As Exception
+                strDescription = "error"
+            End Try
         End If
         Return "<?xml version=""1.0"" encoding=""utf-8""?><SmsResponse><result>" & strResult & "</result><description>" & SecurityElement.Escape(strDescription) & "</description></SmsResponse>"
     End Function

@@ -43,6 +43,12 @@ Public Class FoldersTests
                                   OnMessageBox("Yes")
                                   f.mnuDeleteItem2.PerformClick()
                                   Assert.Equal({"0633333333*", "Ann (0611111111)"}, Listed(f))
+                                  ' Import/Export, even closed at once, reloads the folder.
+                                  OnForm(Of frmImportExport)(Sub(x) x.mnuClose.PerformClick())
+                                  f.sbStatus.Text = ""
+                                  f.mnuImportExport.PerformClick()
+                                  PumpUntil(Function() f.sbStatus.Text <> "")
+                                  Assert.Equal({"0633333333*", "Ann (0611111111)"}, Listed(f))
                                   f.sbStatus.Text = ""
                                   f.mnuGoToSentItems.PerformClick()
                                   PumpUntil(Function() Loaded(f, 1))
@@ -54,6 +60,11 @@ Public Class FoldersTests
                                   f.sbStatus.Text = ""
                                   f.mnuGoToInbox.PerformClick()
                                   PumpUntil(Function() Loaded(f, 2))
+                                  ' A switch back before the folder has loaded.
+                                  f.mnuGoToSentItems.PerformClick()
+                                  f.mnuGoToInbox.PerformClick()
+                                  PumpUntil(Function() Loaded(f, 2))
+                                  Assert.Equal(getString("folders_inbox"), f.Text)
                                   f.mnuClose.PerformClick()
                               End Sub, Function(f) Loaded(f, 3))
         frm.mnuFolders.PerformClick()

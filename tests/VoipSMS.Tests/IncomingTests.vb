@@ -22,7 +22,7 @@ Public Class IncomingTests
         Fresh()
         Dim frm As frmMain = Start()
         Dim lstLaunchers As New List(Of String)
-        For Each intChoice As Integer In {2, 0, 1}
+        For Each intChoice As Integer In {2, 0, 1, 2}
             OnForm(Of frmOptions)(Sub(f)
                                       f.cboInterceptSMS.SelectedIndex = intChoice
                                       f.mnuSave.PerformClick()
@@ -32,7 +32,7 @@ Public Class IncomingTests
             lstLaunchers.Add(String.Join(",", Phone.ReadLaunchers.Select(Function(l) String.Join("|", l.Key, l.Program, l.Arguments, l.Action))))
         Next
         Dim strProgram As String = Path.Combine(ApplicationPath, "VoipSMS.exe")
-        Assert.Equal({"VoipSMS|" & strProgram & "| -received|NotifyAndDelete", "", "VoipSMS|" & strProgram & "| -received|Notify"}, lstLaunchers)
+        Assert.Equal({"VoipSMS|" & strProgram & "| -received|NotifyAndDelete", "", "VoipSMS|" & strProgram & "| -received|Notify", "VoipSMS|" & strProgram & "| -received|NotifyAndDelete"}, lstLaunchers)
     End Sub
 
     <Fact>

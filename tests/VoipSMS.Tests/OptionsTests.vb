@@ -35,11 +35,14 @@ Public Class OptionsTests
                                   f.cboStoreMessages.SelectedIndex = 0
                                   f.cboStoreMessages.SelectedIndex = 2
                                   f.txtFoldersPassword1.Text = "secret"
+                                  OnMessageBox("OK")
+                                  f.mnuSave.PerformClick()
+                                  f.txtFoldersPassword2.Text = "secret"
                                   f.mnuSave.PerformClick()
                               End Sub)
         frm.mnuOptions.PerformClick()
         PumpAnswers()
-        Assert.Equal({getString("warning_disablestoremessages")}, Shown)
+        Assert.Equal({getString("warning_disablestoremessages"), getString("folders_passwordinvalid")}, Shown)
         Assert.True(frm.ipKeyboard.Enabled)
         Assert.Equal(300, frm.tmrAutoComplete.Interval)
         Assert.Equal("+32|300|1|1|2|secret|0|", NextStart().GetData("settings"))
@@ -67,9 +70,31 @@ Public Class OptionsTests
         PumpAnswers()
         Assert.Equal({getString("validate_fillallfields")}, Shown)
         Assert.Equal("Home", frm.cboAccount.Text)
+        ' A delete that Cancel undoes, then the default account renamed.
+        OnForm(Of frmOptions)(Sub(f)
+                                  f.tcSettings.SelectedTab = f.tbpVoipAccounts
+                                  Tap(f.lvwAccounts, 0)
+                                  OnMessageBox("Yes")
+                                  f.mnuDeleteAccount.PerformClick()
+                                  f.mnuCancel.PerformClick()
+                              End Sub)
+        frm.mnuOptions.PerformClick()
+        PumpAnswers()
+        OnForm(Of frmOptions)(Sub(f)
+                                  f.tcSettings.SelectedTab = f.tbpVoipAccounts
+                                  Tap(f.lvwAccounts, 0)
+                                  OnForm(Of frmAccount)(Sub(a)
+                                                            a.txtAccountName.Text = "Work"
+                                                            a.mnuSave.PerformClick()
+                                                        End Sub)
+                                  f.mnuEditAccount.PerformClick()
+                                  f.mnuSave.PerformClick()
+                              End Sub)
+        frm.mnuOptions.PerformClick()
+        PumpAnswers()
         Dim adNext As AppDomain = NextStart()
-        Assert.Equal("Home|http://127.0.0.1:8931/clx/sendsms.php|ann|pw|+31611111111", adNext.GetData("accounts"))
-        Assert.EndsWith("|Home", CStr(adNext.GetData("settings")))
+        Assert.Equal("Work|http://127.0.0.1:8931/clx/sendsms.php|ann|pw|+31611111111", adNext.GetData("accounts"))
+        Assert.EndsWith("|Work", CStr(adNext.GetData("settings")))
     End Sub
 
     <Fact>

@@ -22,6 +22,7 @@ Public Class SendTests
         End Property
 
         Public Sub Dispose() Implements IDisposable.Dispose
+            If Directory.Exists(Outbox) Then Directory.Delete(Outbox)
             prcGateway.Kill()
             prcGateway.WaitForExit()
         End Sub
@@ -45,14 +46,16 @@ Public Class SendTests
         Assert.Equal({"0611111111 True", "Bob 0622222222 True"}, StoreProvider.getProvider(StoreProvider.Folder.SentItems).Load.Select(Function(m) Trim(m.RecipientName & " " & m.RecipientNr & " " & m.Sent)))
     End Sub
 
-    <Fact>
-    Public Sub RefusedSendShowsWhyAndStopsThere()
+    <Theory, InlineData("wrong", "Wrong username or password"), InlineData("pw", "error")>
+    Public Sub RefusedSendShowsWhyAndStopsThere(ByVal password As String, ByVal description As String)
         Fresh()
         Settings.setSetting("store", "1")
         Settings.setSetting("defaultaccount", "Home")
-        MainTests.SaveAccount("Home", "wrong")
+        MainTests.SaveAccount("Home", password)
         Dim strResponse As String = Nothing
         Using New Gateway
+            ' The stand-in answers just "error" when it can't write its outbox, here a folder.
+            If description = "error" Then Directory.CreateDirectory(Gateway.Outbox)
             Dim frm As frmMain = Start()
             frm.txtTo.Text = "0611111111; 0622222222"
             frm.txtMessage.Text = "Hi"
@@ -65,9 +68,9 @@ Public Class SendTests
             PumpAnswers()
             Assert.Equal("0611111111; 0622222222", frm.txtTo.Text)
         End Using
-        Assert.Contains(getString("sendmessage_error") & "Wrong username or password", strResponse)
+        Assert.Contains(getString("sendmessage_error") & description, strResponse)
         Assert.Contains(getString("sendmessage_details") & "http://127.0.0.1:8931/clx/sendsms.php?username=ann&password=********&from=%2B31600000000&to=0611111111&text=Hi", strResponse)
-        Assert.DoesNotContain("wrong", strResponse)
+        Assert.DoesNotContain(password, strResponse)
         Assert.DoesNotContain(String.Format(getString("sendmessage_message_of"), 2, 2), strResponse)
         Assert.False(File.Exists(Gateway.Outbox))
         Assert.Empty(StoreProvider.getProvider(StoreProvider.Folder.SentItems).Load)
@@ -93,13 +96,14 @@ Public Class SendTests
         CheckForUpdate(frm, "OK")
         PumpUntil(Function() File.Exists(strOpened) AndAlso File.ReadAllText(strOpened) <> "")
         Assert.Equal("http://updates.example/VoipSMS.cab" & vbLf, File.ReadAllText(strOpened))
-        Assert.Equal({String.Format(getString("update_newversionavailable"), "2.5.0", "2026-12-01"), getString("update_nonewversionavailable"), getString("update_nonewversionavailable")}, Shown)
+        Assert.Equal({String.Format(getString("update_newversionavailable"), "2.5.0", "2026-12-01"), getString("update_nonewversionavailable"), getString("failed")}, Shown)
     End Sub
 
     Private Shared Sub CheckForUpdate(ByVal frm As frmMain, ByVal button As String)
         Dim intShown As Integer = Shown.Count
         OnForm(Of frmUpdate)(Sub(f)
                                  OnMessageBox(button)
+                                 f.mnuCheck.PerformClick()
                                  f.mnuCheck.PerformClick()
                                  PumpUntil(Function() Shown.Count > intShown)
                                  f.mnuClose.PerformClick()
