@@ -43,15 +43,15 @@ Public Class Favorites
     ''' Entries are appended to the list already held, so a second Load duplicates them.
     ''' </summary>
     Public Function Load() As List(Of String)
-        Dim strXD As New XmlDocument
+        Dim xdocFavorites As New XmlDocument
         If File.Exists(strFilename) Then
-            strXD.Load(strFilename)
-            For Each strNode As XmlNode In strXD.SelectNodes("//favorites/favorite")
+            xdocFavorites.Load(strFilename)
+            For Each xnodFavorite As XmlNode In xdocFavorites.SelectNodes("//favorites/favorite")
                 ' A favorite element without a name attribute makes Attributes("name") Nothing,
                 ' and reading Value then throws.
-                lstFavorites.Add(strNode.Attributes("name").Value)
+                lstFavorites.Add(xnodFavorite.Attributes("name").Value)
             Next
-            strXD = Nothing
+            xdocFavorites = Nothing
         End If
         Return lstFavorites
     End Function

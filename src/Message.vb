@@ -85,10 +85,10 @@ Public Class Message
     Public Overrides Function Equals(ByVal obj As Object) As Boolean
         If TypeOf obj Is VoipSMS.Message Then
             ' additional check
-            Dim MsBj As Message = CType(obj, Message)
+            Dim msgOther As Message = CType(obj, Message)
             ' Name, Sent and Read are ignored, so List.Remove and Contains match a message by
             ' body, number and time.
-            Return MsBj.Body.Equals(Me.Body) AndAlso MsBj.RecipientNr.Equals(Me.RecipientNr) AndAlso MsBj.DateTime.Equals(Me.DateTime)
+            Return msgOther.Body.Equals(Me.Body) AndAlso msgOther.RecipientNr.Equals(Me.RecipientNr) AndAlso msgOther.DateTime.Equals(Me.DateTime)
         Else
             Return False
         End If

@@ -73,17 +73,17 @@ Public Class frmImportExport
 
     Private Sub mnuImportExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuImportExport.Click
 
-        Dim l_Dummy As String = mnuImportExport.Text.ToLower
+        Dim l_MenuText As String = mnuImportExport.Text.ToLower
         ' The lowered menu text must exactly match getString("import") or getString("export"). If
         ' neither matches, the click does nothing.
-        If l_Dummy = getString("import") Then
+        If l_MenuText = getString("import") Then
             ' The box is read-only, so only Browse can fill it.
             If Not (txtImportFilename.Text = "") Then
                 Import()
             Else
                 MessageBox.Show(getString("error_nofilespecified"), getString("import"), MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1)
             End If
-        ElseIf l_Dummy = getString("export") Then
+        ElseIf l_MenuText = getString("export") Then
             Export()
         End If
 
@@ -100,11 +100,11 @@ Public Class frmImportExport
             ' The lowered path is used for the extension check only; Import takes the path as
             ' chosen, since file names are case-sensitive here.
             Dim l_FileType As String = txtImportFilename.Text.ToLower
-            Dim l_Dummy As String = cboImportFolder.Text.ToLower
+            Dim l_FolderName As String = cboImportFolder.Text.ToLower
             ' If no folder name matches, l_Folder keeps its default enum value.
-            If l_Dummy = getString("inbox") Then
+            If l_FolderName = getString("inbox") Then
                 l_Folder = StoreProvider.Folder.Inbox
-            ElseIf l_Dummy = getString("sentitems") Then
+            ElseIf l_FolderName = getString("sentitems") Then
                 l_Folder = StoreProvider.Folder.SentItems
             End If
 
@@ -137,10 +137,10 @@ Public Class frmImportExport
         Dim l_Folder As StoreProvider.Folder
         Dim l_Store As StoreProvider
         Dim l_FileName As String
-        Dim l_Dummy As String = cboExportFolder.Text.ToLower
-        If l_Dummy = getString("inbox") Then
+        Dim l_FolderName As String = cboExportFolder.Text.ToLower
+        If l_FolderName = getString("inbox") Then
             l_Folder = StoreProvider.Folder.Inbox
-        ElseIf l_Dummy = getString("sentitems") Then
+        ElseIf l_FolderName = getString("sentitems") Then
             l_Folder = StoreProvider.Folder.SentItems
         End If
         l_FileName = Now.Year.ToString + "-" + Now.Month.ToString + "-" + Now.Day.ToString

@@ -33,7 +33,7 @@ Public Class frmSendMessage
         Get
             Return accAccount
         End Get
-        Set(ByVal Value As account)
+        Set(ByVal Value As Account)
             accAccount = Value
         End Set
     End Property
