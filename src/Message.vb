@@ -65,8 +65,8 @@ Public Class Message
             ' Nothing throws.
             Value = Value.Replace(vbCrLf, " ")
             Value = Value.Replace(vbNewLine, " ")
-            Value = Value.Replace(Chr(10), " ")
-            Value = Value.Replace(Chr(13), " ")
+            Value = Value.Replace(vbLf, " ")
+            Value = Value.Replace(vbCr, " ")
             Me.strBody = Value
         End Set
     End Property

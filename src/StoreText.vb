@@ -77,7 +77,7 @@ Public Class StoreText
     ''' </summary>
     Public Overrides Function Export(ByVal Filename As String) As Boolean
 
-        Dim lstMessages As List(Of Message) = New List(Of Message)
+        Dim lstMessages As List(Of Message)
         lstMessages = VoipSMS.StoreProvider.getProvider(fSelectedFolder).Load
         If lstMessages Is Nothing Then Return False
         Dim swFile As New StreamWriter(Filename, True)
@@ -105,7 +105,6 @@ Public Class StoreText
     ''' added before the error remain stored.
     ''' </summary>
     Public Overrides Function Import(ByVal Filename As String) As Boolean
-        Dim lstMessages As List(Of Message) = New List(Of Message)
         Try
 
             If System.IO.File.Exists(Filename) Then
@@ -142,8 +141,8 @@ Public Class StoreText
             If parts.Length > 3 Then ParseLine.RecipientNr = parts(3)
             If parts.Length > 4 Then ParseLine.RecipientName = parts(4)
             If parts.Length > 5 Then ParseLine.Body = parts(5)
-            If parts.Length > 6 Then ParseLine.Sent = CBool(IIf(parts(6) = "1", True, False))
-            If parts.Length > 7 Then ParseLine.Read = CBool(IIf(parts(7) = "1", True, False))
+            If parts.Length > 6 Then ParseLine.Sent = (parts(6) = "1")
+            If parts.Length > 7 Then ParseLine.Read = (parts(7) = "1")
         Catch ex As Exception
             Throw (ex)
         End Try
@@ -161,7 +160,7 @@ Public Class StoreText
     ''' the rest back. Returns False only when the folder can't be read.
     ''' </summary>
     Public Overrides Function Delete(ByVal msg As VoipSMS.Message) As Boolean
-        Dim lstMessages As New List(Of VoipSMS.Message)
+        Dim lstMessages As List(Of VoipSMS.Message)
         Dim bRemoved As Boolean = False
         lstMessages = Me.Load
         If lstMessages Is Nothing Then Return False
@@ -198,8 +197,7 @@ Public Class StoreText
     ''' line.
     ''' </summary>
     Public Overrides Function MarkRead(ByVal msg As VoipSMS.Message) As Boolean
-        Dim lstMessages As New List(Of VoipSMS.Message)
-        Dim bMoved As Boolean = False
+        Dim lstMessages As List(Of VoipSMS.Message)
         lstMessages = Load()
         If lstMessages Is Nothing Then Return False
         If lstMessages.IndexOf(msg) > -1 Then
@@ -219,8 +217,7 @@ Public Class StoreText
     ''' Persists the change by sorting and rewriting the whole file through Save.
     ''' </summary>
     Public Overrides Function MarkUnread(ByVal msg As VoipSMS.Message) As Boolean
-        Dim lstMessages As New List(Of VoipSMS.Message)
-        Dim bMoved As Boolean = False
+        Dim lstMessages As List(Of VoipSMS.Message)
         lstMessages = Load()
         If lstMessages Is Nothing Then Return False
         If lstMessages.IndexOf(msg) > -1 Then

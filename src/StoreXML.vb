@@ -106,8 +106,8 @@ End Function
                     xRead.MoveToContent()
                     Dim sDate As String = xRead.GetAttribute("date")
                     Dim sTime As String = xRead.GetAttribute("time")
-                    rdMessage.Sent = IIf(xRead.GetAttribute("sent") = "1", True, False)
-                    rdMessage.Read = IIf(xRead.GetAttribute("read") = "1", True, False)
+                    rdMessage.Sent = (xRead.GetAttribute("sent") = "1")
+                    rdMessage.Read = (xRead.GetAttribute("read") = "1")
                     ' Rebuilds the timestamp from fixed-width fields. For example, "05032024" and
                     ' "1407" give year 2024, month 3, day 5, 14:07:00. A shorter or non-numeric
                     ' value makes Substring or the Date constructor throw.
@@ -149,7 +149,7 @@ End Function
     ''' file. The messages come from whatever provider getProvider returns for the folder.
     ''' </summary>
     Public Overrides Function Export(ByVal Filename As String) As Boolean
-        Dim lstMessages As List(Of Message) = New List(Of Message)
+        Dim lstMessages As List(Of Message)
         lstMessages = StoreProvider.getProvider(fSelectedFolder).Load()
         Dim xWrite As XmlTextWriter = New XmlTextWriter(Filename, Encoding.Default)
 
@@ -181,7 +181,6 @@ End Function
     ''' Any parse or I/O error returns False, and messages added before the error remain stored.
     ''' </summary>
     Public Overrides Function Import(ByVal Filename As String) As Boolean
-        Dim lstMessages As List(Of Message) = New List(Of Message)
         Dim xRead As XmlTextReader = Nothing
         Try
             If System.IO.File.Exists(Filename) Then
@@ -197,8 +196,8 @@ End Function
                     xRead.MoveToContent()
                     Dim sDate As String = xRead.GetAttribute("date")
                     Dim sTime As String = xRead.GetAttribute("time")
-                    importMessage.Sent = IIf(xRead.GetAttribute("sent") = "1", True, False)
-                    importMessage.Read = IIf(xRead.GetAttribute("read") = "1", True, False)
+                    importMessage.Sent = (xRead.GetAttribute("sent") = "1")
+                    importMessage.Read = (xRead.GetAttribute("read") = "1")
                     importMessage.DateTime = New Date(sDate.Substring(4, 4), sDate.Substring(2, 2), sDate.Substring(0, 2), sTime.Substring(0, 2), sTime.Substring(2, 2), 0)
                     xRead.ReadStartElement("message")
                     xRead.MoveToContent()
@@ -242,7 +241,7 @@ End Function
     ''' even when msg was not found.
     ''' </summary>
     Public Overrides Function Delete(ByVal msg As VoipSMS.Message) As Boolean
-        Dim lstMessages As New List(Of VoipSMS.Message)
+        Dim lstMessages As List(Of VoipSMS.Message)
         Dim bRemoved As Boolean = False
         lstMessages = Me.Load
         bRemoved = lstMessages.Remove(msg)
@@ -277,7 +276,7 @@ End Function
     ''' Returns True when msg is found in the stored list and False otherwise.
     ''' </summary>
     Public Overrides Function MarkRead(ByVal msg As VoipSMS.Message) As Boolean
-        Dim lstMessages As New List(Of VoipSMS.Message)
+        Dim lstMessages As List(Of VoipSMS.Message)
         Dim bMoved As Boolean = False
         lstMessages = Load()
         If lstMessages.IndexOf(msg) > -1 Then
@@ -296,7 +295,7 @@ End Function
         End If
     End Function
     Public Overrides Function MarkUnread(ByVal msg As VoipSMS.Message) As Boolean
-        Dim lstMessages As New List(Of VoipSMS.Message)
+        Dim lstMessages As List(Of VoipSMS.Message)
         Dim bMoved As Boolean = False
         lstMessages = Load()
         If lstMessages.IndexOf(msg) > -1 Then

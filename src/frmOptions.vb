@@ -168,12 +168,12 @@ Public Class frmOptions
             ' saved choice stays the same; a new choice registers it again with its
             ' InterceptionAction. On an incoming message the launcher starts VoipSMS.exe with the
             ' -received argument.
-            If cboInterceptSMS.SelectedIndex.Equals(1) Then
+            If cboInterceptSMS.SelectedIndex = InterceptOptionEnum.SaveCopy Then
                 If Not MessageInterceptor.IsApplicationLauncherEnabled(strApplicationKey) OrElse Not .getSetting("incoming_intercept").Equals("1") Then
                     MessageInterceptor.InterceptionAction = InterceptionAction.Notify
                     MessageInterceptor.EnableApplicationLauncher(strApplicationKey, Path.Combine(ApplicationPath, "VoipSMS.exe"), " -received")
                 End If
-            ElseIf cboInterceptSMS.SelectedIndex.Equals(2) Then
+            ElseIf cboInterceptSMS.SelectedIndex = InterceptOptionEnum.Intercept Then
                 If Not MessageInterceptor.IsApplicationLauncherEnabled(strApplicationKey) OrElse Not .getSetting("incoming_intercept").Equals("2") Then
                     MessageInterceptor.InterceptionAction = InterceptionAction.NotifyAndDelete
                     MessageInterceptor.EnableApplicationLauncher(strApplicationKey, Path.Combine(ApplicationPath, "VoipSMS.exe"), " -received")

@@ -72,7 +72,6 @@ Public Class frmSendMessage
         Dim intLength, intCount As Integer
         Dim strResponse, strURL, strPart, strResult, strTail As String
         intCount = 0
-        Dim pending As New Message
         Try
             'quickly sleep the thread so the GUI loads first.
             Thread.Sleep(10)

@@ -67,8 +67,7 @@ Public Class frmUpdate
 
             sResult = ""
             Do While (numBytes > 0)
-                Dim tmpString As New [String](read, 0, numBytes)
-                sResult += tmpString
+                sResult += New [String](read, 0, numBytes)
                 numBytes = readStream.Read(read, 0, 256)
             Loop
 
