@@ -44,11 +44,12 @@ Module Gateway
         ' A proxied request names the whole URL, a direct one only the path.
         Dim uriTarget As New Uri(New Uri("http://127.0.0.1/"), strRequestLine.Split(" "c)(1))
         Dim strStatus As String = "200 OK"
+        Dim strFile As String = Path.Combine(strFiles, uriTarget.AbsolutePath.TrimStart("/"c))
         Dim arrBody() As Byte
         If uriTarget.AbsolutePath.EndsWith("/sendsms.php") Then
             arrBody = Encoding.UTF8.GetBytes(SendSms(ReadQuery(uriTarget.Query)))
-        ElseIf File.Exists(Path.Combine(strFiles, uriTarget.AbsolutePath.TrimStart("/"c))) Then
-            arrBody = File.ReadAllBytes(Path.Combine(strFiles, uriTarget.AbsolutePath.TrimStart("/"c)))
+        ElseIf File.Exists(strFile) Then
+            arrBody = File.ReadAllBytes(strFile)
         Else
             strStatus = "404 Not Found"
             arrBody = Encoding.UTF8.GetBytes("not found")
